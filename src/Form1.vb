@@ -108,7 +108,7 @@ Public Class Form1
             Dim form As New System.Runtime.Serialization.Formatters.Soap.SoapFormatter(Nothing, con)
             form.Serialize(fs, caldata)
             fs.Close()
-            projectname = IO.Path.GetDirectoryName(openfile) & "\" & IO.Path.GetFileNameWithoutExtension(openfile)
+            projectname = IO.Path.Combine(IO.Path.GetDirectoryName(openfile), IO.Path.GetFileNameWithoutExtension(openfile))
             LabelProject.Text = projectname
             ListBox2.Enabled = False
             ListBox1.Enabled = True
@@ -145,7 +145,7 @@ Public Class Form1
             fs.Close()
             ListBox1.Enabled = True
             ListBox2.Enabled = False
-            projectname = IO.Path.GetDirectoryName(OpenFileDialog1.FileName) & "\" & IO.Path.GetFileNameWithoutExtension(OpenFileDialog1.FileName)
+            projectname = IO.Path.Combine(IO.Path.GetDirectoryName(OpenFileDialog1.FileName), IO.Path.GetFileNameWithoutExtension(OpenFileDialog1.FileName))
             LabelProject.Text = projectname
         End If
     End Sub
@@ -202,17 +202,11 @@ Public Class Form1
     End Sub
 
     Private Sub PrintingInstructionsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles PrintingInstructionsToolStripMenuItem.Click
-        Dim myprocess As New System.Diagnostics.Process
-        myprocess.StartInfo.FileName = Application.StartupPath & "\Printing.pdf"
-        myprocess.Start()
-        myprocess.Close()
+        opendocument(IO.Path.Combine(Application.StartupPath, "Printing.pdf"))
     End Sub
 
     Private Sub OtherSoftwareToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles OtherSoftwareToolStripMenuItem.Click
-        Dim myprocess As New System.Diagnostics.Process
-        myprocess.StartInfo.FileName = "http://www.samplesoftware.example"
-        myprocess.Start()
-        myprocess.Close()
+        opendocument("http://www.samplesoftware.example")
     End Sub
 
     Private Sub AboutToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles AboutToolStripMenuItem.Click
@@ -225,10 +219,7 @@ Public Class Form1
     End Sub
 
     Private Sub ToolStripStatusLabel1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripStatusLabel1.Click
-        Dim myprocess As New System.Diagnostics.Process
-        myprocess.StartInfo.FileName = "http://www.samplesoftware.example"
-        myprocess.Start()
-        myprocess.Close()
+        opendocument("http://www.samplesoftware.example")
     End Sub
 
 End Class

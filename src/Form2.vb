@@ -71,9 +71,9 @@ Public Class Form2
         MonthCalendar1.SetDate(selecteddate)
 
         Try
-            Dim icons_path As String = Application.StartupPath() & "\icons"
+            Dim icons_path As String = Path.Combine(Application.StartupPath(), "icons")
             If Directory.Exists(icons_path) Then
-                Dim icons_array() As String = Directory.GetFiles(Application.StartupPath & "\icons")
+                Dim icons_array() As String = Directory.GetFiles(icons_path)
                 Dim stFile As String
                 Dim fil As Integer
                 Dim img As Image
@@ -120,7 +120,7 @@ Public Class Form2
     End Sub
     Private Sub Button2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button2.Click
         TextBox1.Text = ""
-        Me.Hide()
+        Me.Close()
     End Sub
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
         If PictureBox1.Image Is Nothing Then
@@ -179,10 +179,7 @@ Public Class Form2
 
                 bmp_month.Save(filenamebmp, ImageFormat.Jpeg)
 
-                Dim f As Process = New Process()
-                f.StartInfo.FileName = filenamebmp
-                f.Start()
-                f.Close()
+                opendocument(filenamebmp)
 
                 g.Dispose()
                 bmp_calendar.Dispose()
@@ -192,7 +189,7 @@ Public Class Form2
             Catch ex As Exception
                 MessageBox.Show(ex.Message, "Error", MessageBoxButtons.OK, MessageBoxIcon.Error)
             End Try
-            Me.Hide()
+            Me.Close()
 
         End If
     End Sub

@@ -171,11 +171,8 @@ Public Class FormCover
             ' At 300 DPI the 2400 x 4125 page prints at 8 x 13.75 inches.
             bmp_month.SetResolution(300, 300)
             bmp_month.Save(fileprint, Imaging.ImageFormat.Jpeg)
-            Dim p As New Process
-            ' Starting a file path opens it in the program associated with JPEG files.
-            p.StartInfo.FileName = fileprint
-            p.Start()
-            p.Close()
+            ' This opens the page in the program associated with JPEG files.
+            opendocument(fileprint)
 
             gmain.Dispose()
             bmp_month.Dispose()
@@ -217,7 +214,7 @@ Public Class FormCover
             ButtonZoomOut.Enabled = False
         End Try
 
-        Me.Hide()
+        Me.Close()
     End Sub
 
     Private Sub ButtonZoomOut_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonZoomOut.Click

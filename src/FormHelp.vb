@@ -70,8 +70,8 @@ Public Class FormHelp
     End Sub
 
     Private Sub RichTextBox1_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkClickedEventArgs) Handles RichTextBox1.LinkClicked
-        ' The RichTextBox detects web addresses as links, and the link text is handed to the shell
-        ' to open.
-        System.Diagnostics.Process.Start(e.LinkText)
+        ' The RichTextBox detects web addresses as links, and the link text is handed to the
+        ' desktop to open.
+        opendocument(e.LinkText)
     End Sub
 End Class

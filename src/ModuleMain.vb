@@ -18,4 +18,20 @@ Module ModuleMain
         Application.Run(New Form1)
 
     End Sub
+    ''' <summary>
+    ''' Opens a file or web address in the desktop's default program: through xdg-open on Unix,
+    ''' where Mono's shell execute fails, and through the shell elsewhere.
+    ''' </summary>
+    Sub opendocument(ByVal target As String)
+        Dim myprocess As New Process
+        If Environment.OSVersion.Platform = PlatformID.Unix Then
+            myprocess.StartInfo.FileName = "xdg-open"
+            myprocess.StartInfo.Arguments = """" & target & """"
+            myprocess.StartInfo.UseShellExecute = False
+        Else
+            myprocess.StartInfo.FileName = target
+        End If
+        myprocess.Start()
+        myprocess.Close()
+    End Sub
 End Module

@@ -331,7 +331,7 @@ Public Class Form2
             If s <> "" Then
                 Dim days As String() = s.Split(";")
                 Dim j As Integer
-                For j = 0 To days.GetUpperBound(0) - 1
+                For j = 0 To days.GetUpperBound(0)
                     Dim dayx As String() = days(j).Split(",")
                     text_array(j + 1, 0) = dayx(0)
                     text_array(j + 1, 1) = dayx(1)
@@ -357,7 +357,7 @@ Public Class Form2
     End Sub
     Private Sub MonthCalendar1_DateChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DateRangeEventArgs) Handles MonthCalendar1.DateChanged
         Dim inInt As Integer
-        If MonthCalendar1.SelectionStart.Month <> frmMain.ListBox1.SelectedIndex Then
+        If MonthCalendar1.SelectionStart.Month <> selecteddate.Month Then
             MonthCalendar1.SetDate(selecteddate)
         Else
             updatedata()

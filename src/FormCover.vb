@@ -81,6 +81,8 @@ Public Class FormCover
             PictureBox1.Width = CInt(bmp_picture.Width * r)
             PictureBox1.Height = CInt(bmp_picture.Height * r)
             PictureBox1.Image = bmp_picture.GetThumbnailImage(PictureBox1.Width, PictureBox1.Height, Nothing, Nothing)
+            ButtonZoomIn.Enabled = True
+            ButtonZoomOut.Enabled = True
         Catch ex As Exception
             MessageBox.Show("Cannot open the file.", "Open Image File", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try

@@ -74,6 +74,14 @@ Public MustInherit Class ProgramTest
         Return New Point(-1, -1)
     End Function
 
+    ''' <summary>Checks that a page of 2400 x 4125 pixels and its setup lie beside the project file.</summary>
+    Protected Sub AssertSaved(ByVal page As String, ByVal setup As String)
+        Using bmp As New Bitmap(Saved(page))
+            Assert.Equal(New Size(2400, 4125), bmp.Size)
+        End Using
+        Assert.True(File.Exists(Saved(setup)))
+    End Sub
+
     Protected Function Saved(ByVal name As String) As String
         Return Path.Combine(dir, name)
     End Function

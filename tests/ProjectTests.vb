@@ -20,7 +20,7 @@ Public Class ProjectTests
             caldata = CType(New SoapFormatter().Deserialize(fs), Hashtable)
         End Using
         Assert.Equal(Year, caldata("Year"))
-        Assert.Equal(True, caldata("International"))
+        Assert.Equal(frm.RadioButtonInternational1.Checked, caldata("International"))
         Assert.Equal(Saved("cal"), frm.LabelProject.Text)
         Assert.False(frm.ListBox2.Enabled)
         Assert.True(frm.ListBox1.Enabled)

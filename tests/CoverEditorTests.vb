@@ -6,13 +6,13 @@ Public Class CoverEditorTests
     <Fact>
     Public Sub OkWritesThePageAndTheSetupAndReopeningRestoresThemWithZoomOn()
         Dim frm As Form1 = StartWithProject()
-        Dim steps As New List(Of Func(Of Form, Boolean))(PickPhoto(Of FormCover)("Select Picture for Cover"))
-        steps.Add(OnForm(Of FormCover)(Sub(cover)
-                                           cover.TextBoxTitle.Text = "SEASONS"
-                                           cover.TextBoxDescription.Text = "Hills"
-                                           Press(cover, "OK")
-                                       End Sub, Function(cover) cover.PictureBox1.Image IsNot Nothing))
-        Answering(Sub() frm.ListBox1.SelectedIndex = 0, steps.ToArray())
+        Answering(Sub() frm.ListBox1.SelectedIndex = 0,
+                  WithPhoto(Of FormCover)("Select Picture for Cover", Function(cover) cover.PictureBox1,
+                                          Sub(cover)
+                                              cover.TextBoxTitle.Text = "SEASONS"
+                                              cover.TextBoxDescription.Text = "Hills"
+                                              Press(cover, "OK")
+                                          End Sub))
 
         AssertSaved("cal_A0.jpg", "cal_0.xml")
         Answering(Sub() frm.ListBox1.SelectedIndex = 1, OnForm(Of Form2)(Sub(ed) Press(ed, "Cancel")))
@@ -32,11 +32,11 @@ Public Class CoverEditorTests
         Dim steps As New List(Of Func(Of Form, Boolean)) From {
             OnForm(Of FormCover)(Sub(cover) Press(cover, "OK")),
             Box("Select a Picture", "OK")}
-        steps.AddRange(PickPhoto(Of FormCover)("Select Picture for Cover"))
-        steps.Add(OnForm(Of FormCover)(Sub(cover)
-                                           cover.TextBoxTitle.Text = " "
-                                           Press(cover, "OK")
-                                       End Sub, Function(cover) cover.PictureBox1.Image IsNot Nothing))
+        steps.AddRange(WithPhoto(Of FormCover)("Select Picture for Cover", Function(cover) cover.PictureBox1,
+                                               Sub(cover)
+                                                   cover.TextBoxTitle.Text = " "
+                                                   Press(cover, "OK")
+                                               End Sub))
         steps.Add(Box("Title Message", "OK"))
         steps.Add(OnForm(Of FormCover)(Sub(cover)
                                            cover.TextBoxTitle.Text = New String("W"c, 30)

@@ -4,16 +4,16 @@ Public Class MonthEditorTests
     <Fact>
     Public Sub OkSaveWritesThePageAndTheSetupAndReopeningRestoresThem()
         Dim frm As Form1 = StartWithProject()
-        Dim steps As New List(Of Func(Of Form, Boolean))(PickPhoto(Of Form2)("Select Picture"))
-        steps.Add(OnForm(Of Form2)(Sub(ed)
-                                       Assert.Equal(11, ed.Panel2.Controls.Count)
-                                       ed.TextBoxDescription.Text = "Lake"
-                                       Enter(ed, New Date(Year, 1, 5), "Fair")
-                                       ClickOn(ed.Panel2.Controls(3))
-                                       Enter(ed, New Date(Year, 1, 31), "Party")
-                                       Press(ed, "OK Save")
-                                   End Sub, Function(ed) ed.PictureBox1.Image IsNot Nothing))
-        Answering(Sub() frm.ListBox1.SelectedIndex = 1, steps.ToArray())
+        Answering(Sub() frm.ListBox1.SelectedIndex = 1,
+                  WithPhoto(Of Form2)("Select Picture", Function(ed) ed.PictureBox1,
+                                      Sub(ed)
+                                          Assert.Equal(11, ed.Panel2.Controls.Count)
+                                          ed.TextBoxDescription.Text = "Lake"
+                                          Enter(ed, New Date(Year, 1, 5), "Fair")
+                                          ClickOn(ed.Panel2.Controls(3))
+                                          Enter(ed, New Date(Year, 1, 31), "Party")
+                                          Press(ed, "OK Save")
+                                      End Sub))
 
         AssertSaved("cal_A1.jpg", "cal_1.xml")
         Answering(Sub() frm.ListBox1.SelectedIndex = 2, OnForm(Of Form2)(Sub(ed) Press(ed, "Cancel")))
@@ -44,12 +44,12 @@ Public Class MonthEditorTests
     Public Sub ThePagePutsTheFirstInTheColumnOfItsWeekday(ByVal monday As Boolean)
         Dim frm As Form1 = StartWithProject(monday)
         Dim first As New Date(Year, 3, 1)
-        Dim steps As New List(Of Func(Of Form, Boolean))(PickPhoto(Of Form2)("Select Picture"))
-        steps.Add(OnForm(Of Form2)(Sub(ed)
-                                       Enter(ed, first, "One")
-                                       Press(ed, "OK Save")
-                                   End Sub, Function(ed) ed.PictureBox1.Image IsNot Nothing))
-        Answering(Sub() frm.ListBox1.SelectedIndex = 3, steps.ToArray())
+        Answering(Sub() frm.ListBox1.SelectedIndex = 3,
+                  WithPhoto(Of Form2)("Select Picture", Function(ed) ed.PictureBox1,
+                                      Sub(ed)
+                                          Enter(ed, first, "One")
+                                          Press(ed, "OK Save")
+                                      End Sub))
         Dim column As Integer = If(monday, (first.DayOfWeek + 6) Mod 7, first.DayOfWeek)
         Assert.Equal(New Point(column, 0), TextCell(Saved("cal_A3.jpg")))
     End Sub
@@ -58,13 +58,13 @@ Public Class MonthEditorTests
     Public Sub OnTheFourteenthEntryADayCanBePickedAndItsTextIsListedAndDrawn()
         Dim frm As Form1 = StartWithProject()
         Dim day As New Date(Year + 1, 1, 15)
-        Dim steps As New List(Of Func(Of Form, Boolean))(PickPhoto(Of Form2)("Select Picture"))
-        steps.Add(OnForm(Of Form2)(Sub(ed)
-                                       Enter(ed, day, "Trip")
-                                       Assert.Equal({"15 Trip -1"}, Entries(ed))
-                                       Press(ed, "OK Save")
-                                   End Sub, Function(ed) ed.PictureBox1.Image IsNot Nothing))
-        Answering(Sub() frm.ListBox1.SelectedIndex = 13, steps.ToArray())
+        Answering(Sub() frm.ListBox1.SelectedIndex = 13,
+                  WithPhoto(Of Form2)("Select Picture", Function(ed) ed.PictureBox1,
+                                      Sub(ed)
+                                          Enter(ed, day, "Trip")
+                                          Assert.Equal({"15 Trip -1"}, Entries(ed))
+                                          Press(ed, "OK Save")
+                                      End Sub))
         Dim cell As Integer = New Date(Year + 1, 1, 1).DayOfWeek + 14
         Assert.Equal(New Point(cell Mod 7, cell \ 7), TextCell(Saved("cal_B7-0.jpg")))
     End Sub
@@ -100,8 +100,8 @@ Public Class MonthEditorTests
         Try
             Answering(Sub() frm.ListBox1.SelectedIndex = 1,
                       OnForm(Of Form2)(Sub(ed)
-                                           Assert.Equal(12, ed.Panel2.Controls.Count)
-                                           Press(ed, "Cancel")
+                                          Assert.Equal(12, ed.Panel2.Controls.Count)
+                                          Press(ed, "Cancel")
                                        End Sub))
         Finally
             File.Delete(icon)

@@ -24,7 +24,7 @@ Public MustInherit Class ProgramTest
         frm.RadioButtonInternational1.Checked = Not monday
         frm.RadioButtonInternational2.Checked = monday
         Answering(AddressOf frm.ButtonStartNewProject.PerformClick,
-                  Box("Upgrade", "OK"), Box("New Project", "Yes"), FileBox(Path.Combine(dir, "cal")))
+                  Box("Upgrade", "OK"), Box("New Project", "Yes"), FileBox(Saved("cal")))
         Return frm
     End Function
 
@@ -44,9 +44,9 @@ Public MustInherit Class ProgramTest
         Return file
     End Function
 
-    ''' <summary>Steps that pick a photo in an editor with a Select Picture button.</summary>
-    Protected Function PickPhoto(Of T As Form)(ByVal button As String) As Func(Of Form, Boolean)()
-        Return {OnForm(Of T)(Sub(f) Press(f, button)), FileBox(Photo())}
+    ''' <summary>Steps that pick a photo with an editor's button, then do act once its picture shows.</summary>
+    Protected Function WithPhoto(Of T As Form)(ByVal button As String, ByVal picture As Func(Of T, PictureBox), ByVal act As Action(Of T)) As Func(Of Form, Boolean)()
+        Return {OnForm(Of T)(Sub(f) Press(f, button)), FileBox(Photo()), OnForm(act, Function(f) picture(f).Image IsNot Nothing)}
     End Function
 
     ''' <summary>Picks a day in the month editor and types its text, as a user who then tabs away.</summary>

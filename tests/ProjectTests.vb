@@ -14,7 +14,7 @@ Public Class ProjectTests
         Assert.False(frm.ListBox1.Enabled)
 
         Answering(AddressOf frm.ButtonStartNewProject.PerformClick,
-                  Box("New Project", "Yes"), FileBox(Path.Combine(dir, "cal")))
+                  Box("New Project", "Yes"), FileBox(Saved("cal")))
         Dim caldata As Hashtable
         Using fs As New FileStream(Saved("cal.proj"), FileMode.Open)
             caldata = CType(New SoapFormatter().Deserialize(fs), Hashtable)

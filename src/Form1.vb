@@ -119,12 +119,16 @@ Public Class Form1
         OpenFileDialog1.Filter = "Project (*.proj)|*.proj"
         OpenFileDialog1.AddExtension = True
         OpenFileDialog1.FilterIndex = 0
-        If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK Then
+        If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK AndAlso FormCover.IsPlainSetupFile(OpenFileDialog1.FileName) Then
             Dim con As New System.Runtime.Serialization.StreamingContext(System.Runtime.Serialization.StreamingContextStates.File)
             Dim form As New System.Runtime.Serialization.Formatters.Soap.SoapFormatter(Nothing, con)
             Dim fs As New System.IO.FileStream(OpenFileDialog1.FileName, System.IO.FileMode.Open)
             Dim caldata As Hashtable
-            caldata = form.Deserialize(fs)
+            Try
+                caldata = form.Deserialize(fs)
+            Finally
+                fs.Close()
+            End Try
             Dim di As DictionaryEntry
             Dim key As String
             For Each di In caldata
@@ -142,7 +146,6 @@ Public Class Form1
                         End If
                 End Select
             Next
-            fs.Close()
             ListBox1.Enabled = True
             ListBox2.Enabled = False
             projectname = IO.Path.Combine(IO.Path.GetDirectoryName(OpenFileDialog1.FileName), IO.Path.GetFileNameWithoutExtension(OpenFileDialog1.FileName))
@@ -162,7 +165,7 @@ Public Class Form1
         Else
             Dim m As Integer = ListBox1.SelectedIndex
             Dim y As Integer = ListBox2.SelectedItem
-            If y = 0 Then
+            If y = 0 Or m < 0 Then
                 Exit Sub
             End If
             selecteddate = DateSerial(y, m, 1)

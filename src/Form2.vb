@@ -79,8 +79,12 @@ Public Class Form2
                 Dim img As Image
                 For fil = 0 To icons_array.Length - 1
                     stFile = icons_array(fil)
-                    img = Image.FromFile(stFile)
-                    ImageList1.Images.Add(img)
+                    Try
+                        img = Image.FromFile(stFile)
+                        ImageList1.Images.Add(img)
+                        img.Dispose()
+                    Catch ex As Exception
+                    End Try
                 Next
             Else
                 Directory.CreateDirectory(icons_path)
@@ -105,7 +109,7 @@ Public Class Form2
 
         If text_array(1, 1) <> "" Then
             Dim inInt As Integer = CInt(text_array(1, 1) - 0)
-            If inInt > 0 Then
+            If inInt >= 0 Then
                 PictureBoxIcon.Image = ImageList1.Images(inInt)
             End If
         Else
@@ -210,12 +214,14 @@ Public Class Form2
         r = r / 1.05
         PictureBox1.Width = bmp_picture.Width * r
         PictureBox1.Height = bmp_picture.Height * r
+        PictureBox1.Image.Dispose()
         PictureBox1.Image = bmp_picture.GetThumbnailImage(PictureBox1.Width, PictureBox1.Height, Nothing, Nothing)
     End Sub
     Private Sub ButtonZoomIn_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ButtonZoomIn.Click
         r = r * 1.05
         PictureBox1.Width = bmp_picture.Width * r
         PictureBox1.Height = bmp_picture.Height * r
+        PictureBox1.Image.Dispose()
         PictureBox1.Image = bmp_picture.GetThumbnailImage(PictureBox1.Width, PictureBox1.Height, Nothing, Nothing)
     End Sub
     Private Sub PictureBox1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureBox1.MouseDown
@@ -269,7 +275,7 @@ Public Class Form2
         Dim s As String
         Dim i As Integer
         For i = 1 To text_array.GetUpperBound(0)
-            s += text_array(i, 0) & "," & text_array(i, 1) & ";"
+            s += Uri.EscapeDataString(text_array(i, 0)) & "," & text_array(i, 1) & ";"
         Next i
         If s.EndsWith(";") Then s = s.Substring(0, s.Length - 1)
         ht.Add("Dates", s)
@@ -294,7 +300,7 @@ Public Class Form2
         ListView1.Columns.Add("Text", 90, HorizontalAlignment.Left)
         Application.DoEvents()
 
-        If Not File.Exists(xmlfile) Then
+        If Not File.Exists(xmlfile) OrElse Not FormCover.IsPlainSetupFile(xmlfile) Then
             OpenFileDialog1.FileName = ""
             PictureBox1.Left = 0
             PictureBox1.Top = 0
@@ -305,7 +311,12 @@ Public Class Form2
             Dim formatter2 As New SoapFormatter(Nothing, ctx2)
 
             Dim fs2 As New FileStream(xmlfile, FileMode.Open)
-            Dim ht2 As Hashtable = formatter2.Deserialize(fs2)
+            Dim ht2 As Hashtable
+            Try
+                ht2 = formatter2.Deserialize(fs2)
+            Finally
+                fs2.Close()
+            End Try
 
 
             Dim de As DictionaryEntry
@@ -333,7 +344,7 @@ Public Class Form2
                 Dim j As Integer
                 For j = 0 To days.GetUpperBound(0)
                     Dim dayx As String() = days(j).Split(",")
-                    text_array(j + 1, 0) = dayx(0)
+                    text_array(j + 1, 0) = Uri.UnescapeDataString(dayx(0))
                     text_array(j + 1, 1) = dayx(1)
                 Next
             End If
@@ -351,7 +362,6 @@ Public Class Form2
                 ButtonZoomIn.Enabled = False
                 ButtonZoomOut.Enabled = False
             End Try
-            fs2.Close()
             updatedata()
         End If
     End Sub
@@ -366,7 +376,7 @@ Public Class Form2
             TextBox1.Text = text_array(selectedday, 0)
             If text_array(selectedday, 1) <> "" Then
                 inInt = CInt(text_array(selectedday, 1) - 0)
-                If inInt > 0 Then
+                If inInt >= 0 Then
                     PictureBoxIcon.Image = ImageList1.Images(inInt)
                 End If
             Else
@@ -439,7 +449,7 @@ Public Class Form2
             Dim pt As New PointF(1880, 24)
 
             Dim fntyear As Font = New Font("Microsoft Sans Serif", 150, FontStyle.Bold)
-            gp.AddString(frmMain.ListBox2.SelectedItem, fntyear.FontFamily, fntyear.Style, fntyear.Size, pt, New StringFormat)
+            gp.AddString(fdate.Year, fntyear.FontFamily, fntyear.Style, fntyear.Size, pt, New StringFormat)
             gmain.SmoothingMode = SmoothingMode.AntiAlias
             gmain.DrawPath(New Pen(Color.Black, 6), gp)
             gmain.FillPath(New System.Drawing.SolidBrush(Color.FromArgb(0, Color.White)), gp)
@@ -486,6 +496,8 @@ Public Class Form2
                 If flg_last Then week = 0
                 createcell(day, week)
             Next
+            grr.Dispose()
+            gmain.Dispose()
 
         Catch ex As Exception
             MsgBox(ex.Message)

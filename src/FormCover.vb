@@ -55,7 +55,12 @@ Public Class FormCover
 
         ' The file is deserialized only after IsPlainSetupFile has passed it. Keys other than the
         ' six below are ignored.
-        Dim setup As Hashtable = formatter.Deserialize(fse)
+        Dim setup As Hashtable
+        Try
+            setup = formatter.Deserialize(fse)
+        Finally
+            fse.Close()
+        End Try
         Dim de As DictionaryEntry
         Dim en As IDictionaryEnumerator = setup.GetEnumerator
         While en.MoveNext()
@@ -86,7 +91,6 @@ Public Class FormCover
         Catch ex As Exception
             MessageBox.Show("Cannot open the file.", "Open Image File", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try
-        fse.Close()
 
 
     End Sub
@@ -156,6 +160,7 @@ Public Class FormCover
             ' nor the setup, and the form stays open.
             If textwidth > 2320 Then
                 MessageBox.Show("The Title text is too long; please shorten it.", "Title Text", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                gmain.Dispose()
                 Exit Sub
             End If
             gp.Reset()
@@ -225,6 +230,7 @@ Public Class FormCover
         r /= 1.05
         PictureBox1.Width = CInt(bmp_picture.Width * r)
         PictureBox1.Height = CInt(bmp_picture.Height * r)
+        PictureBox1.Image.Dispose()
         PictureBox1.Image = bmp_picture.GetThumbnailImage(PictureBox1.Width, PictureBox1.Height, Nothing, Nothing)
     End Sub
 
@@ -232,6 +238,7 @@ Public Class FormCover
         r *= 1.05
         PictureBox1.Width = CInt(bmp_picture.Width * r)
         PictureBox1.Height = CInt(bmp_picture.Height * r)
+        PictureBox1.Image.Dispose()
         PictureBox1.Image = bmp_picture.GetThumbnailImage(PictureBox1.Width, PictureBox1.Height, Nothing, Nothing)
     End Sub
 
@@ -280,8 +287,8 @@ Public Class FormCover
         Me.Close()
     End Sub
 
-    'The setup file holds only a Hashtable of strings and numbers; accept nothing else.
-    Private Shared Function IsPlainSetupFile(ByVal path As String) As Boolean
+    'A setup or project file holds only a Hashtable of strings and numbers; accept nothing else.
+    Friend Shared Function IsPlainSetupFile(ByVal path As String) As Boolean
         Const envNs As String = "http://schemas.xmlsoap.org/soap/envelope/"
         Const encNs As String = "http://schemas.xmlsoap.org/soap/encoding/"
         Const xsdNs As String = "http://www.w3.org/2001/XMLSchema"

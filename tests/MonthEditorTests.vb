@@ -1,3 +1,5 @@
+Imports System.Runtime.Serialization.Formatters.Soap
+
 Public Class MonthEditorTests
     Inherits ProgramTest
 
@@ -9,7 +11,7 @@ Public Class MonthEditorTests
                                       Sub(ed)
                                           Assert.Equal(11, ed.Panel2.Controls.Count)
                                           ed.TextBoxDescription.Text = "Lake"
-                                          Enter(ed, New Date(Year, 1, 5), "Fair")
+                                          Enter(ed, New Date(Year, 1, 5), "Fair, dry; warm")
                                           ClickOn(ed.Panel2.Controls(3))
                                           Enter(ed, New Date(Year, 1, 31), "Party")
                                           Press(ed, "OK Save")
@@ -22,7 +24,7 @@ Public Class MonthEditorTests
                                        Assert.Equal("Lake", ed.TextBoxDescription.Text)
                                        Assert.NotNull(ed.PictureBox1.Image)
                                        Assert.True(ed.ButtonZoomIn.Enabled)
-                                       Assert.Equal({"5 Fair 3", "31 Party -1"}, Entries(ed))
+                                       Assert.Equal({"5 Fair, dry; warm 3", "31 Party -1"}, Entries(ed))
                                        Press(ed, "Cancel")
                                    End Sub))
         Assert.True(frm.Enabled)
@@ -55,7 +57,7 @@ Public Class MonthEditorTests
     End Sub
 
     <Fact>
-    Public Sub OnTheFourteenthEntryADayCanBePickedAndItsTextIsListedAndDrawn()
+    Public Sub OnTheFourteenthEntryADayCanBePickedAndItsTextIsListedAndDrawnUnderTheNextYear()
         Dim frm As Form1 = StartWithProject()
         Dim day As New Date(Year + 1, 1, 15)
         Answering(Sub() frm.ListBox1.SelectedIndex = 13,
@@ -67,6 +69,31 @@ Public Class MonthEditorTests
                                       End Sub))
         Dim cell As Integer = New Date(Year + 1, 1, 1).DayOfWeek + 14
         Assert.Equal(New Point(cell Mod 7, cell \ 7), TextCell(Saved("cal_B7-0.jpg")))
+        Answering(Sub() frm.ListBox1.SelectedIndex = 1,
+                  WithPhoto(Of Form2)("Select Picture", Function(ed) ed.PictureBox1, Sub(ed) Press(ed, "OK Save")))
+        Assert.NotEqual(YearInTheHeader("cal_A1.jpg"), YearInTheHeader("cal_B7-0.jpg"))
+    End Sub
+
+    ''' <summary>The pixels of the header's corner that shows the page's year.</summary>
+    Private Function YearInTheHeader(ByVal page As String) As Integer()
+        Using bmp As New Bitmap(Saved(page))
+            Return Enumerable.Range(0, 180 * 390).Select(Function(i) bmp.GetPixel(2000 + i Mod 390, 2200 + i \ 390).ToArgb()).ToArray()
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub ASetupFileThatHoldsMoreThanPlainValuesIsNotLoaded()
+        Dim frm As Form1 = StartWithProject()
+        Dim setup As New Hashtable From {{"PictDescr", "Refused"}, {"List", New ArrayList}}
+        Using fs As New FileStream(Saved("cal_1.xml"), FileMode.Create)
+            Dim formatter As New SoapFormatter
+            formatter.Serialize(fs, setup)
+        End Using
+        Answering(Sub() frm.ListBox1.SelectedIndex = 1,
+                  OnForm(Of Form2)(Sub(ed)
+                                       Assert.Equal("", ed.TextBoxDescription.Text)
+                                       Press(ed, "Cancel")
+                                   End Sub))
     End Sub
 
     <Fact>

@@ -43,6 +43,19 @@ Public Class ProjectTests
     End Sub
 
     <Fact>
+    Public Sub AProjectFileThatHoldsMoreThanPlainValuesIsNotOpened()
+        Dim frm As Form1 = Start()
+        Dim caldata As New Hashtable From {{"Year", Year}, {"International", True}, {"List", New ArrayList}}
+        Using fs As New FileStream(Saved("cal.proj"), FileMode.Create)
+            Dim formatter As New SoapFormatter
+            formatter.Serialize(fs, caldata)
+        End Using
+        Answering(AddressOf frm.ButtonOpenExistingProject.PerformClick, FileBox(Saved("cal.proj")))
+        Assert.False(frm.ListBox1.Enabled)
+        Assert.NotEqual(Saved("cal"), frm.LabelProject.Text)
+    End Sub
+
+    <Fact>
     Public Sub AYearFrom2011OnShowsTheUpgradeNoticeAndLeavesTheMonthList()
         Dim frm As Form1 = Start()
         Dim months As Object() = frm.ListBox1.Items.Cast(Of Object)().ToArray()

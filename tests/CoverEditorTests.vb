@@ -1,5 +1,3 @@
-Imports System.Runtime.Serialization.Formatters.Soap
-
 Public Class CoverEditorTests
     Inherits ProgramTest
 
@@ -51,11 +49,7 @@ Public Class CoverEditorTests
     <Fact>
     Public Sub ASetupFileThatHoldsMoreThanPlainValuesIsNotLoaded()
         Dim frm As Form1 = StartWithProject()
-        Dim setup As New Hashtable From {{"Title", "Refused"}, {"List", New ArrayList}}
-        Using fs As New FileStream(Saved("cal_0.xml"), FileMode.Create)
-            Dim formatter As New SoapFormatter
-            formatter.Serialize(fs, setup)
-        End Using
+        WriteSoap("cal_0.xml", New Hashtable From {{"Title", "Refused"}, {"List", New ArrayList}})
         Answering(Sub() frm.ListBox1.SelectedIndex = 0,
                   OnForm(Of FormCover)(Sub(cover)
                                            Assert.Equal("HAPPY HOLIDAYS", cover.TextBoxTitle.Text)

@@ -1,5 +1,3 @@
-Imports System.Runtime.Serialization.Formatters.Soap
-
 Public Class MonthEditorTests
     Inherits ProgramTest
 
@@ -84,11 +82,7 @@ Public Class MonthEditorTests
     <Fact>
     Public Sub ASetupFileThatHoldsMoreThanPlainValuesIsNotLoaded()
         Dim frm As Form1 = StartWithProject()
-        Dim setup As New Hashtable From {{"PictDescr", "Refused"}, {"List", New ArrayList}}
-        Using fs As New FileStream(Saved("cal_1.xml"), FileMode.Create)
-            Dim formatter As New SoapFormatter
-            formatter.Serialize(fs, setup)
-        End Using
+        WriteSoap("cal_1.xml", New Hashtable From {{"PictDescr", "Refused"}, {"List", New ArrayList}})
         Answering(Sub() frm.ListBox1.SelectedIndex = 1,
                   OnForm(Of Form2)(Sub(ed)
                                        Assert.Equal("", ed.TextBoxDescription.Text)

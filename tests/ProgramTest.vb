@@ -82,6 +82,14 @@ Public MustInherit Class ProgramTest
         Assert.True(File.Exists(Saved(setup)))
     End Sub
 
+    ''' <summary>Writes data beside the project as the program writes its files, with the SOAP formatter.</summary>
+    Protected Sub WriteSoap(ByVal name As String, ByVal data As Hashtable)
+        Using fs As New FileStream(Saved(name), FileMode.Create)
+            Dim formatter As New Runtime.Serialization.Formatters.Soap.SoapFormatter
+            formatter.Serialize(fs, data)
+        End Using
+    End Sub
+
     Protected Function Saved(ByVal name As String) As String
         Return Path.Combine(dir, name)
     End Function

@@ -45,11 +45,7 @@ Public Class ProjectTests
     <Fact>
     Public Sub AProjectFileThatHoldsMoreThanPlainValuesIsNotOpened()
         Dim frm As Form1 = Start()
-        Dim caldata As New Hashtable From {{"Year", Year}, {"International", True}, {"List", New ArrayList}}
-        Using fs As New FileStream(Saved("cal.proj"), FileMode.Create)
-            Dim formatter As New SoapFormatter
-            formatter.Serialize(fs, caldata)
-        End Using
+        WriteSoap("cal.proj", New Hashtable From {{"Year", Year}, {"International", True}, {"List", New ArrayList}})
         Answering(AddressOf frm.ButtonOpenExistingProject.PerformClick, FileBox(Saved("cal.proj")))
         Assert.False(frm.ListBox1.Enabled)
         Assert.NotEqual(Saved("cal"), frm.LabelProject.Text)

@@ -1,6 +1,6 @@
 Public Class FormHelp
 
-    Private Sub Form3_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub FormHelp_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         On Error Resume Next
         Dim rtf As String
         Dim appPath As String = Application.StartupPath()

@@ -108,7 +108,7 @@ Public Class Form2
         openXML()
 
         If text_array(1, 1) <> "" Then
-            Dim inInt As Integer = CInt(text_array(1, 1) - 0)
+            Dim inInt As Integer = CInt(text_array(1, 1))
             If inInt >= 0 Then
                 PictureBoxIcon.Image = ImageList1.Images(inInt)
             End If
@@ -175,7 +175,7 @@ Public Class Form2
                 fnt = New Font("Microsoft Sans Serif", 20)
                 g.DrawString(strCount, fnt, brush, bmp_month.Width - 96, bmp_month.Height - 88)
 
-                Dim filenamebmp As Object
+                Dim filenamebmp As String
 
                 filenamebmp = projectname & "_" & strCount & ".jpg"
 
@@ -375,7 +375,7 @@ Public Class Form2
             selecteddate = MonthCalendar1.SelectionStart
             TextBox1.Text = text_array(selectedday, 0)
             If text_array(selectedday, 1) <> "" Then
-                inInt = CInt(text_array(selectedday, 1) - 0)
+                inInt = CInt(text_array(selectedday, 1))
                 If inInt >= 0 Then
                     PictureBoxIcon.Image = ImageList1.Images(inInt)
                 End If
@@ -388,7 +388,6 @@ Public Class Form2
 
     End Sub
     Sub updatedata()
-        Dim tx As String = ""
         ListView1.Clear()
         ListView1.Columns.Add("Icon", 40, HorizontalAlignment.Left)
         ListView1.Columns.Add("Day", 40, HorizontalAlignment.Left)
@@ -427,7 +426,7 @@ Public Class Form2
         Dim headers As String
 
         Try
-            Dim fdate As Date = DateSerial(yearname, frmMain.ListBox1.SelectedIndex + 0, 1)
+            Dim fdate As Date = DateSerial(yearname, frmMain.ListBox1.SelectedIndex, 1)
             Dim numberofdays As Integer = System.DateTime.DaysInMonth(fdate.Year, fdate.Month)
 
             Dim daynumber As Integer = fdate.DayOfWeek
@@ -547,8 +546,8 @@ Public Class Form2
             End If
         End If
 
-        Dim x As Object = cell Mod 7
-        Dim y As Object = cell \ 7
+        Dim x As Integer = cell Mod 7
+        Dim y As Integer = cell \ 7
         gmain.DrawImage(bmp, x * (w + 30), y * (h + 30) + headerheight)
         g.Dispose()
         bmp.Dispose()

@@ -117,7 +117,7 @@ Public Class FormCover
             ' This maps the panel viewport back to source pixels by dividing by r. For example,
             ' with r = 0.5 and the picture at Left = -40, the crop starts at x = 80 and spans 320
             ' / 0.5 = 640 pixels.
-            srcrect = New Rectangle(CInt((-PictureBox1.Left) / r), CInt((-PictureBox1.Top) / r), CInt(Panel1.Width / r), CInt((Panel1.Height / r)))
+            srcrect = New Rectangle(CInt((-PictureBox1.Left) / r), CInt((-PictureBox1.Top) / r), CInt(Panel1.Width / r), CInt(Panel1.Height / r))
             ' The destination keeps the panel's shape: 320 x 260 scaled by 5.625 gives 1800 x
             ' 1462.
             Dim destrect As New Rectangle(300, 320, w, h)
@@ -174,7 +174,7 @@ Public Class FormCover
             ' zooming keeps working if the form is shown again.
             bmp_picture.Dispose()
 
-            Dim fileprint As Object = projectname & "_A0.jpg"
+            Dim fileprint As String = projectname & "_A0.jpg"
             ' At 300 DPI the 2400 x 4125 page prints at 8 x 13.75 inches.
             bmp_month.SetResolution(300, 300)
             bmp_month.Save(fileprint, Imaging.ImageFormat.Jpeg)

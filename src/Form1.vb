@@ -58,8 +58,8 @@ Public Class Form1
 
         ready = True
         frmDay = New Form2
-        Dim z As Integer = System.Globalization.CultureInfo.CurrentCulture.DateTimeFormat.FirstDayOfWeek
-        If z = 1 Then
+        Dim firstdayofweek As Integer = System.Globalization.CultureInfo.CurrentCulture.DateTimeFormat.FirstDayOfWeek
+        If firstdayofweek = DayOfWeek.Monday Then
             RadioButtonInternational2.Checked = True
         Else
             RadioButtonInternational1.Checked = True
@@ -105,8 +105,8 @@ Public Class Form1
             caldata.Add("International", RadioButtonInternational1.Checked)
             Dim fs As New System.IO.FileStream(openfile, System.IO.FileMode.Create)
             Dim con As New System.Runtime.Serialization.StreamingContext(System.Runtime.Serialization.StreamingContextStates.File)
-            Dim form As New System.Runtime.Serialization.Formatters.Soap.SoapFormatter(Nothing, con)
-            form.Serialize(fs, caldata)
+            Dim formatter As New System.Runtime.Serialization.Formatters.Soap.SoapFormatter(Nothing, con)
+            formatter.Serialize(fs, caldata)
             fs.Close()
             projectname = IO.Path.Combine(IO.Path.GetDirectoryName(openfile), IO.Path.GetFileNameWithoutExtension(openfile))
             LabelProject.Text = projectname
@@ -121,11 +121,11 @@ Public Class Form1
         OpenFileDialog1.FilterIndex = 0
         If OpenFileDialog1.ShowDialog() = Windows.Forms.DialogResult.OK AndAlso FormCover.IsPlainSetupFile(OpenFileDialog1.FileName) Then
             Dim con As New System.Runtime.Serialization.StreamingContext(System.Runtime.Serialization.StreamingContextStates.File)
-            Dim form As New System.Runtime.Serialization.Formatters.Soap.SoapFormatter(Nothing, con)
+            Dim formatter As New System.Runtime.Serialization.Formatters.Soap.SoapFormatter(Nothing, con)
             Dim fs As New System.IO.FileStream(OpenFileDialog1.FileName, System.IO.FileMode.Open)
             Dim caldata As Hashtable
             Try
-                caldata = form.Deserialize(fs)
+                caldata = formatter.Deserialize(fs)
             Finally
                 fs.Close()
             End Try

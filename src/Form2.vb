@@ -108,9 +108,9 @@ Public Class Form2
         openXML()
 
         If text_array(1, 1) <> "" Then
-            Dim inInt As Integer = CInt(text_array(1, 1))
-            If inInt >= 0 Then
-                PictureBoxIcon.Image = ImageList1.Images(inInt)
+            Dim iconindex As Integer = CInt(text_array(1, 1))
+            If iconindex >= 0 Then
+                PictureBoxIcon.Image = ImageList1.Images(iconindex)
             End If
         Else
             PictureBoxIcon.Image = Nothing
@@ -366,7 +366,7 @@ Public Class Form2
         End If
     End Sub
     Private Sub MonthCalendar1_DateChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DateRangeEventArgs) Handles MonthCalendar1.DateChanged
-        Dim inInt As Integer
+        Dim iconindex As Integer
         If MonthCalendar1.SelectionStart.Month <> selecteddate.Month Then
             MonthCalendar1.SetDate(selecteddate)
         Else
@@ -375,9 +375,9 @@ Public Class Form2
             selecteddate = MonthCalendar1.SelectionStart
             TextBox1.Text = text_array(selectedday, 0)
             If text_array(selectedday, 1) <> "" Then
-                inInt = CInt(text_array(selectedday, 1))
-                If inInt >= 0 Then
-                    PictureBoxIcon.Image = ImageList1.Images(inInt)
+                iconindex = CInt(text_array(selectedday, 1))
+                If iconindex >= 0 Then
+                    PictureBoxIcon.Image = ImageList1.Images(iconindex)
                 End If
             Else
                 PictureBoxIcon.Image = Nothing
@@ -420,8 +420,8 @@ Public Class Form2
         Dim monthname As String = frmMain.ListBox1.SelectedItem
         Dim yearname As String = frmMain.ListBox2.SelectedItem
         Dim d As Integer = 1
-        Dim week As Integer = 0
-        Dim day As Integer
+        Dim cellday As Integer = 0
+        Dim cell As Integer
         Dim gp As New GraphicsPath
         Dim headers As String
 
@@ -483,17 +483,17 @@ Public Class Form2
             Next
 
             Dim flg_last As Boolean = False
-            For day = 0 To 41
-                If day >= daynumber Then
+            For cell = 0 To 41
+                If cell >= daynumber Then
                     If d <= numberofdays Then
-                        week = d
+                        cellday = d
                         d = d + 1
                     Else
                         flg_last = True
                     End If
                 End If
-                If flg_last Then week = 0
-                createcell(day, week)
+                If flg_last Then cellday = 0
+                createcell(cell, cellday)
             Next
             grr.Dispose()
             gmain.Dispose()
@@ -518,7 +518,7 @@ Public Class Form2
         g.Clear(clr)
 
         Dim rct As Rectangle
-        Dim space As Integer
+        Dim lineindex As Integer
 
         If d > 0 Then
             sz = g.MeasureString(strD, fnt)
@@ -529,13 +529,13 @@ Public Class Form2
 
             If entry <> "" Then
                 txt.Text = entry
-                For space = txt.Lines.Length - 1 To 0 Step -1
-                    Dim tx As String = txt.Lines(space)
+                For lineindex = txt.Lines.Length - 1 To 0 Step -1
+                    Dim tx As String = txt.Lines(lineindex)
                     sz = g.MeasureString(tx, fnt_small)
                     sf.Alignment = StringAlignment.Center
                     g.DrawString(tx, fnt_small, br_small, w / 2, h - 60 - lineno * sz.Height * 0.66, sf)
                     lineno += 1
-                Next space
+                Next lineindex
             End If
 
             If text_array(d, 1) <> "" Then

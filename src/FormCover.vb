@@ -136,10 +136,10 @@ Public Class FormCover
             ' The text is laid out once at the origin only to measure its width. It is then reset
             ' and laid out again at the centred point.
             gp.AddString(frmMain.ListBox2.SelectedItem, fnts.FontFamily, fnts.Style, fnts.Size, pt, New StringFormat)
-            Dim rectfload As RectangleF
-            rectfload = gp.GetBounds
+            Dim textbounds As RectangleF
+            textbounds = gp.GetBounds
             Dim textwidth As Single
-            textwidth = rectfload.Width
+            textwidth = textbounds.Width
             gp.Reset()
             ' This centres the year on the 2400-pixel page, 40 pixels below the footer line
             ' (1782).
@@ -154,8 +154,8 @@ Public Class FormCover
             fnts = New Font("Microsoft Sans Serif", 120, FontStyle.Bold)
             pt = New PointF(0, 0)
             gp.AddString(TextBoxTitle.Text, fnts.FontFamily, fnts.Style, fnts.Size, pt, New StringFormat)
-            rectfload = gp.GetBounds
-            textwidth = rectfload.Width
+            textbounds = gp.GetBounds
+            textwidth = textbounds.Width
             ' 2320 leaves at least 40 pixels on each side. Leaving here writes neither the image
             ' nor the setup, and the form stays open.
             If textwidth > 2320 Then
